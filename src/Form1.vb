@@ -88,14 +88,14 @@ Public Class Form1
     ' Function for opening (again) if necessary
     '
     Private Sub opensess()
-        strUserName = usernamef.Text.ToString
-        strPassword = passwdf.Text.ToString
-        strCallingProgram = "Mimer SQL Validator DotNet".ToString
-        strCallingProgramVersion = "V1".ToString
-        strTargetDbms = "N/A".ToString
-        strTargetDbmsVersion = "N/A".ToString
-        strConnectionTechnology = "N/A".ToString
-        strConnectionTechnologyVersion = "N/A".ToString
+        strUserName = usernamef.Text
+        strPassword = passwdf.Text
+        strCallingProgram = "Mimer SQL Validator DotNet"
+        strCallingProgramVersion = "V1"
+        strTargetDbms = "N/A"
+        strTargetDbmsVersion = "N/A"
+        strConnectionTechnology = "N/A"
+        strConnectionTechnologyVersion = "N/A"
         ' The service accepts only 0 or 1 here.
         intInteractive = 1 ' Just needs a number 0 or 1
 
@@ -149,7 +149,7 @@ Public Class Form1
                 ' Named users see the service's own error text. Anonymous users get a fixed
                 ' message.
                 If strUserName <> "anonymous" Then
-                    strResult &= webException.Message.ToString
+                    strResult &= webException.Message
                 Else
                     strResult &= "Connection to Validator web service could not be established."
                 End If
@@ -171,7 +171,7 @@ Public Class Form1
             processQuery.Url = ourSession.target.ToString() + "/SQL99Validator"
             ' The session id and key come from openSession. The report is requested as html
             ' because it is shown in the browser.
-            queryResult = processQuery.validateSQL(ourSession.sessionId, ourSession.sessionKey, inputsql.Text.ToString, "html".ToString)
+            queryResult = processQuery.validateSQL(ourSession.sessionId, ourSession.sessionKey, inputsql.Text, "html")
             strResult &= queryResult.data.ToString & " </span></p></body></html>"
             strFile.Write(strResult) 'Write the new result ...
             strFile.Close() ' close the result file for writing...
@@ -196,7 +196,7 @@ Public Class Form1
 
         Catch processException
             strResult &= "Validator web service could not process your SQL query.<br/>" + _
-            "Error message:<br/>" + processException.Message.ToString + " </span></p></body></html>"
+            "Error message:<br/>" + processException.Message + " </span></p></body></html>"
             strFile.Write(strResult) ' Write the error result ...
             strFile.Close() ' close the result file for writing...
             valoutput2.Navigate(strFilePath) ' display it in browser... 
