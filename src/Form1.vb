@@ -233,7 +233,7 @@ Public Class Form1
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' This makes the sql-input and the validator-output
         ' resizeable along with the window.
-        intBoxHeight = CInt(Math.Floor(CDbl(Me.Height - 104)) / 2)
+        intBoxHeight = CInt((Me.Height - 104) / 2)
         ' Half of the form height minus 104 pixels of fixed space. At the 456-pixel minimum
         ' height this gives (456 - 104) / 2 = 176, which matches the designer height of both
         ' boxes. CInt rounds halves to even, so 457 also gives 176.
