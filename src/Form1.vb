@@ -133,7 +133,7 @@ Public Class Form1
     '
     'query_Submit
     '
-    Private Function query_Submit()
+    Private Sub query_Submit()
         Dim processException As Exception
         Dim webException As Exception
         ' The browser loads the report from this file on disk. Every path below must append
@@ -161,7 +161,7 @@ Public Class Form1
                 StatusBar1.Text = "" ' and put the standard in status bar...
                 ' Skips validation entirely. sessioninit is still False, so the next submit
                 ' retries the login.
-                Exit Function
+                Exit Sub
             End Try
         End If
 
@@ -204,7 +204,7 @@ Public Class Form1
             ' Any validation failure drops the session, so the next submit logs in again.
             sessioninit = False ' This means that we must open a new session...
         End Try
-    End Function
+    End Sub
     '
     'cmdvalidate_Click
     '
